@@ -109,6 +109,11 @@ Public Class Form1
             ' WM_CLOSE is not passed to the base handler. Application.Exit ends the whole
             ' application instead of closing only this window.
             Case &H10   'WM_CLOSE
+                ' Mono's Application.Exit closes each form with a WM_CLOSE of its own, which
+                ' the base handler takes, so it does not call itself again.
+                Static exiting As Boolean
+                If exiting Then Exit Select
+                exiting = True
                 writeDebug("WndProc. Received WM_CLOSE. Exiting application. Bye & 73", 0)
 
                 Application.Exit()
