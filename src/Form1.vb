@@ -148,8 +148,10 @@ Public Class Form1
             ' The LEDs do not exist yet, and RepositionControls checks for that.
             RepositionControls()
 
+            ' Posted, so it comes after initForm below, which sets the window back to normal, and
+            ' after the window is on the screen, which Mono needs to minimize it.
             If GetSetting(appname, "General", "Minimize", "") = "1" Then
-                Me.WindowState = FormWindowState.Minimized
+                Me.BeginInvoke(Sub() Me.WindowState = FormWindowState.Minimized)
                 writeDebug("Form1-load(): window minimized", 0)
             End If
 
