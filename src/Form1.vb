@@ -1098,6 +1098,8 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        ' Saving the settings sets fromSetup, which would keep Reinitialize from checking for updates.
+        fromSetup = False
         initForm()
     End Sub
 
