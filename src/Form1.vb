@@ -1087,6 +1087,9 @@ Public Class Form1
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         SavePosition(Me, appname)
+        ' Mono does not add the tray icon to components, so it is not disposed with the form and
+        ' its finalizer fails at exit.
+        tray.Dispose()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
