@@ -118,10 +118,7 @@ Friend Class Running
     ''' <summary>Closes the main window as a user does, which ends the program.</summary>
     Sub Dispose() Implements IDisposable.Dispose
         If ui.IsAlive Then
-            Start(Sub(f)
-                      If f.serialPort.IsOpen Then f.serialPort.Close()
-                      f.Close()
-                  End Sub)
+            Start(Sub(f) f.Close())
             If Not ui.Join(10000) Then Throw New TimeoutException("the program does not end")
         End If
     End Sub
