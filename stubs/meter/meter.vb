@@ -24,6 +24,7 @@ Module meter
                         output.Write(data, 0, data.Length)
                         output.Flush()
                     Catch ex As Exception When TypeOf ex Is IndexOutOfRangeException OrElse TypeOf ex Is FormatException
+                        ' No reading in the file: no answer.
                     End Try
                 Case "A"c
                     alarm = (alarm + 1) Mod 5
