@@ -106,11 +106,10 @@ Public Class Form1
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         'https://www.codeproject.com/Tips/5278417/Gracefully-Exit-Winforms-Application-by-Override
         Select Case m.Msg
-            ' WM_CLOSE is not passed to the base handler. Application.Exit ends the whole
-            ' application instead of closing only this window.
+            ' The first WM_CLOSE is not passed to the base handler. Application.Exit ends the whole
+            ' application instead of closing only this window. Mono's Application.Exit closes each
+            ' form with a WM_CLOSE of its own, which the base handler takes.
             Case &H10   'WM_CLOSE
-                ' Mono's Application.Exit closes each form with a WM_CLOSE of its own, which
-                ' the base handler takes, so it does not call itself again.
                 Static exiting As Boolean
                 If exiting Then Exit Select
                 exiting = True
