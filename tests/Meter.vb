@@ -10,16 +10,15 @@ Friend Class Meter
     Friend Const Port As String = "/dev/ttyUSB47"
     Private ReadOnly file As String = Path.GetTempFileName()
     Private ReadOnly socat As Diagnostics.Process
-    ''' <summary>What the meter wrote to its standard error: the "M" and "F" commands it took.</summary>
-    Friend ReadOnly Commands As New Text.StringBuilder()
+    Private ReadOnly errors As New Text.StringBuilder()
 
     Sub New(power As Double, swr As Double)
         Reading(power, swr)
         Dim meterExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "meter.exe")
         socat = Diagnostics.Process.Start(New ProcessStartInfo("socat", $"pty,raw,echo=0,link={Port} EXEC:""mono {meterExe} {file}""") With {.UseShellExecute = False, .RedirectStandardError = True})
         AddHandler socat.ErrorDataReceived, Sub(sender, e)
-                                                SyncLock Commands
-                                                    Commands.Append(e.Data)
+                                                SyncLock errors
+                                                    errors.Append(e.Data)
                                                 End SyncLock
                                             End Sub
         socat.BeginErrorReadLine()
@@ -35,6 +34,13 @@ Friend Class Meter
     Sub SwitchOff()
         IO.File.WriteAllText(file, "")
     End Sub
+
+    ''' <summary>What the meter wrote to its standard error: the "M" and "F" commands it took.</summary>
+    Function Commands() As String
+        SyncLock errors
+            Return errors.ToString()
+        End SyncLock
+    End Function
 
     Sub Dispose() Implements IDisposable.Dispose
         If Not socat.HasExited Then socat.Kill()

@@ -35,7 +35,7 @@ Public Class MeterTests
         Using meter As New Meter(100, 2), program As New Running("COMPort", Meter.Port, "UDPDisabled", "1")
             program.WaitFor(Function(f) ComLed(f) = Color.LimeGreen)
             meter.SwitchOff()
-            program.WaitFor(Function(f) ComLed(f) = Color.Red, 10)
+            program.WaitFor(Function(f) ComLed(f) = Color.Red)
         End Using
     End Sub
 
@@ -55,7 +55,7 @@ Public Class MeterTests
                             Running.Click(f.pbMode)
                             Running.Click(f.pbPeakAvgTune)
                         End Sub)
-            Running.Until(Function() meter.Commands.ToString() = "MF")
+            Running.Until(Function() meter.Commands() = "MF")
         End Using
     End Sub
 
