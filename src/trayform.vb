@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Form1 shows and activates this borderless form on a right click on the tray icon; it opens
-''' its menu at the mouse pointer and hides again when the menu closes.
+''' its menu at the mouse pointer and closes again when the menu closes: under Mono, a form hidden
+''' while active (the menu closed with Escape) raises no Activated when it is shown again.
 ''' </summary>
 Public Class trayform
 
@@ -9,7 +10,7 @@ Public Class trayform
     End Sub
 
     Private Sub trayMenu_Closed(sender As Object, e As ToolStripDropDownClosedEventArgs) Handles trayMenu.Closed
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ' The same as a left click on the tray icon.

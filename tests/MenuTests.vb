@@ -79,6 +79,10 @@ Public Class MenuTests
             program.WaitFor(Function(f) f.Visible)
             program.Act(Sub(f) trayClick(f, MouseButtons.Right))
             program.WaitFor(Function(f) MyProject.Forms.trayform.trayMenu.Visible)
+            ' Closed with Escape, it opens again on the next right click.
+            program.Act(Sub(f) MyProject.Forms.trayform.trayMenu.Close(ToolStripDropDownCloseReason.Keyboard))
+            program.Act(Sub(f) trayClick(f, MouseButtons.Right))
+            program.WaitFor(Function(f) MyProject.Forms.trayform.trayMenu.Visible)
 
             program.Act(Sub(f) f.WindowState = FormWindowState.Minimized)
             program.WaitFor(Function(f) f.WindowState = FormWindowState.Minimized)
