@@ -93,7 +93,7 @@ Public Class MenuTests
             program.WaitFor(Function(f) f.WindowState = FormWindowState.Minimized)
             program.Act(Sub(f) trayClick(f, MouseButtons.Left))
             program.WaitFor(Function(f) f.WindowState = FormWindowState.Normal)
-            Assert.False(program.Ask(Function(f) MyProject.Forms.trayform.Visible))
+            Assert.Null(Running.OpenForm(Function(form) TypeOf form Is trayform))
 
             program.Start(Sub(f) MyProject.Forms.trayform.ToolStripMenuExit.PerformClick())
             Running.Until(Function() program.Ended)
