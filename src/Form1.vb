@@ -679,10 +679,15 @@ Public Class Form1
         ' This runs on a thread-pool thread. The 20 ms pause lets more of the reply arrive before
         ' ReadExisting. A line that is still split fails the checks in parseString and is dropped,
         ' not joined.
-        Dim SerialIn As String = serialPort.ReadExisting()
-        ' Invoke blocks this thread until parseString has finished on the UI thread, so readings
-        ' are handled one at a time.
-        Me.Invoke(Sub() parseString(SerialIn))
+        Try
+            Dim SerialIn As String = serialPort.ReadExisting()
+            ' Invoke blocks this thread until parseString has finished on the UI thread, so readings
+            ' are handled one at a time.
+            Me.Invoke(Sub() parseString(SerialIn))
+        Catch ex As Exception
+            ' The port or the form was closed during the pause (re-init, unplugged device, exit).
+            ' Nothing handles an exception on this thread, so the reading is dropped here.
+        End Try
 
     End Sub
 

@@ -56,6 +56,7 @@ Public Class SerialPort
     End Sub
 
     Public Function ReadExisting() As String
+        If Not IsOpen Then Throw New InvalidOperationException("The port is closed.")
         SyncLock received
             Dim text As String = received.ToString()
             received.Clear()

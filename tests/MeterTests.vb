@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 Public Class MeterTests
 
     Private Shared Function ComLed(f As Form1) As Color
@@ -13,6 +15,10 @@ Public Class MeterTests
             ' The file is read on every poll.
             meter.Reading(50, 1.5)
             program.WaitFor(Function(f) f.LblPower.Text = "50.00")
+            ' A reading that arrives as the port closes is dropped, not thrown on the reader's thread.
+            program.Act(Sub(f) f.serialPort.Close())
+            Dim received As MethodInfo = GetType(Form1).GetMethod("serialPort_DataReceived", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.Null(Record.Exception(Sub() received.Invoke(program.Form, {program.Form.serialPort, Nothing})))
         End Using
     End Sub
 
