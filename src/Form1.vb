@@ -799,7 +799,7 @@ Public Class Form1
                         swr = lastswr
                     End If
 
-                    RichTextBox1.AppendText("power and refpower 0, settting last swr=" & lastswr & vbNewLine)
+                    RichTextBox1.Text = "power and refpower 0, settting last swr=" & lastswr & vbNewLine
                     RichTextBox1.ScrollToCaret()
 
                     'and also reset the peak-value (set to label to show when tx is off)

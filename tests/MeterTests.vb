@@ -1,4 +1,6 @@
 Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports System.Threading
 
 Public Class MeterTests
 
@@ -29,6 +31,9 @@ Public Class MeterTests
             meter.Reading(0, 1)
             program.WaitFor(Function(f) f.LblPower.Text = "0.00")
             Assert.Equal("2.00", program.Ask(Function(f) f.lblSWR.Text))
+            ' Idle polls go on several times a second; the hidden text box keeps only the last note.
+            Thread.Sleep(1000)
+            Assert.Single(Regex.Matches(program.Ask(Function(f) f.RichTextBox1.Text), "power and refpower 0"))
 
             SaveSetting(Running.appname, "General", "ResetSWR", "1")
             program.Act(Sub(f) f.ToolStripMenuItem1.PerformClick())
