@@ -142,7 +142,7 @@ Public Class settings
         Try
             Dim udpIP As String = cbUDPIP.Text
             Dim udpPort As String = tbUDPPort.Text
-            Dim comPort As String = cbCOMPort.SelectedItem
+            Dim comPort As String = cbCOMPort.Text
             Dim udpDisabled As Boolean = cbDisableUDP.Checked
             Dim demoPower As String = tbDemoPower.Text
             Dim demoSWR As Double = numDemoSWR.Value
