@@ -13,8 +13,10 @@ Public Class RoundedLabel
         path.AddArc(rect.X, rect.Y + rect.Height - diameter, diameter, diameter, 90, 90)
         path.CloseFigure()
         ' Setting Region clips the control itself, so the parent shows through outside the rounded
-        ' corners.
+        ' corners. The region it replaces is released here, as Mono's setter does not.
+        Dim oldRegion As Region = Me.Region
         Me.Region = New Region(path)
+        If oldRegion IsNot Nothing Then oldRegion.Dispose()
 
         Using brush As New SolidBrush(Me.BackColor)
             e.Graphics.FillPath(brush, path)
@@ -25,7 +27,9 @@ Public Class RoundedLabel
             sf.Alignment = StringAlignment.Center
             sf.LineAlignment = StringAlignment.Center
             e.Graphics.DrawString(Me.Text, Me.Font, brush, rect, sf)
+            sf.Dispose()
         End Using
+        path.Dispose()
     End Sub
 
 End Class
