@@ -257,7 +257,7 @@ Module helper
                         Return (False)
                     End If
                     ' part is a String, so it is compared as a number here.
-                    If part > 255 Then
+                    If part > 255 Or testInt < 0 Then
                         Return (False)
                     End If
                 Next
