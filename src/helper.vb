@@ -418,8 +418,10 @@ Module helper
                     Dim tDate As String
                     tDate = DateTime.Now.ToString("ddMMyyyy_HHmmss")
                     If Path = "" Then Path = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                    debugfile = Path & "\LP100A-UDP-Bridge_debug_" & tDate & ".log"
-                    FileSystem.FileOpen(1, debugfile, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+                    Dim newfile As String = Path & "\LP100A-UDP-Bridge_debug_" & tDate & ".log"
+                    FileSystem.FileOpen(1, newfile, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
+                    ' Kept only once the file is open, so a failed open is tried again on the next call.
+                    debugfile = newfile
                 End If
                 Dim tStr As String
                 Dim lStr As String
