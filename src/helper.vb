@@ -11,7 +11,7 @@ Imports System.Security.Cryptography
 
 Module helper
 
-    Private dummycounter As Short
+    Private dummycounter As Integer
     Dim randomGenerator As New Random()
     Dim updateTimer As System.Timers.Timer
     Dim previousPower As Double
@@ -59,8 +59,7 @@ Module helper
             writer.WriteStartDocument()
             writer.WriteStartElement("LP100A")
             writer.WriteElementString("fwdpwr", dbldummy.ToString("F2"))
-            ' This is a Short, so the call after it reaches 32767 throws OverflowException, and
-            ' nothing here catches it.
+            ' An Integer, so a demo run does not reach the point where the count overflows.
             dummycounter = dummycounter + 1
             writer.WriteElementString("refpwr", dummycounter.ToString)
             writer.WriteElementString("test", "test1234")
