@@ -939,7 +939,7 @@ Public Class Form1
         settings.BringToFront()
     End Sub
 
-    Private Sub pbAntenna_Click(sender As Object, e As EventArgs) Handles pbMode.Click
+    Private Sub pbMode_Click(sender As Object, e As EventArgs) Handles pbMode.Click
         If demoMode = False Then
             Try
                 ' These are single-letter meter commands. They are skipped in demo mode or when
@@ -955,7 +955,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles pbPeakAvgTune.Click
+    Private Sub pbPeakAvgTune_Click(sender As Object, e As EventArgs) Handles pbPeakAvgTune.Click
         If demoMode = False Then
             Try
                 If serialPort.IsOpen Then
@@ -1225,7 +1225,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles pbDemoTX.Click
+    Private Sub pbDemoTX_Click(sender As Object, e As EventArgs) Handles pbDemoTX.Click
         If demoTX = False Then
             pbDemoTX.BackColor = Color.Red
             demoTX = True
@@ -1321,7 +1321,7 @@ Public Class Form1
 
     End Function
 
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles pbAlarm.Click
+    Private Sub pbAlarm_Click(sender As Object, e As EventArgs) Handles pbAlarm.Click
         If demoMode = False Then
             Try
                 If serialPort.IsOpen Then
