@@ -698,8 +698,8 @@ Public Class Form1
         Dim power As Double
         Dim swr As Double
         Dim z As Double
-        Dim current As Double
-        Dim temp As Short
+        Dim phase As Double
+        Dim highswr As Short
         Dim dbm As Double
         Dim alarmnumber As Double
         Dim reflectedpower As Double
@@ -772,13 +772,13 @@ Public Class Form1
                 ' False.
                 alarmnumber = helper.setAlarmLabel(CInt(arr(3)))
                 ' The alarm uses the SWR as received, before the idle branch below replaces it
-                ' with 0 or lastswr. temp carries the alarm flag (1 or 0) into the XML packet.
+                ' with 0 or lastswr. highswr carries the alarm flag (1 or 0) into the XML packet.
                 If swr > swrAlarm Then
                     raiseAlarm(True)
-                    temp = 1
+                    highswr = 1
                 Else
                     raiseAlarm(False)
-                    temp = 0
+                    highswr = 0
                 End If
 
                 helper.drawLevelMeter(power)
@@ -789,7 +789,7 @@ Public Class Form1
                 If power = 0 And swr = 1 And reflectedpower = 0 Then
                     'if swr set to zero it we lose the last swr reading.
 
-                    current = 0.0
+                    phase = 0.0
                     dbm = 0.0
 
                     If ResetSWRAfterTX Then
@@ -813,12 +813,12 @@ Public Class Form1
                 Else
                     z = Double.Parse(arr(1), System.Globalization.CultureInfo.InvariantCulture)
 
-                    ' A bad current or dBm field falls back to 0 instead of dropping the whole
+                    ' A bad phase or dBm field falls back to 0 instead of dropping the whole
                     ' reading.
                     Try
-                        current = Double.Parse(arr(2), System.Globalization.CultureInfo.InvariantCulture)
+                        phase = Double.Parse(arr(2), System.Globalization.CultureInfo.InvariantCulture)
                     Catch ex As Exception
-                        current = 0.0
+                        phase = 0.0
                     End Try
 
                     Try
@@ -829,10 +829,10 @@ Public Class Form1
 
                 End If
 
-                resistance = helper.getR(swr, current, z)
+                resistance = helper.getR(swr, phase, z)
                 lblR.Text = resistance.ToString("F1")
 
-                reactance = CDbl(helper.getX(z, current))
+                reactance = CDbl(helper.getX(z, phase))
                 lblX.Text = reactance.ToString("F1")
 
                 'R and X are calculated here and not read from the data-string forwarded by the LP-100A unit
@@ -851,7 +851,7 @@ Public Class Form1
                 lblref.Text = reflectedpower.ToString("F2")
                 lblSWR.Text = swr.ToString("F2")
                 lblZ.Text = z.ToString("F1")
-                lblPhase.Text = current.ToString("F1")
+                lblPhase.Text = phase.ToString("F1")
                 lbldbm.Text = dbm.ToString("F1")
 
                 pnSpacerFWD.Width = calcPnWidth(LblPower)
@@ -861,7 +861,7 @@ Public Class Form1
                 'send data if udpactivated = true
                 If udpactivated = True Then
                     'udp send string must be like bnagraph.xml-string of Thetis
-                    UDPSend.sendTxt(helper.getXMLString(power, reflectedpower, swr, z, current, dbm, temp, peakhold, alarmnumber, resistance, reactance))
+                    UDPSend.sendTxt(helper.getXMLString(power, reflectedpower, swr, z, phase, dbm, highswr, peakhold, alarmnumber, resistance, reactance))
                 End If
 
             End If
