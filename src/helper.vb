@@ -38,11 +38,11 @@ Module helper
 
     Function getReflectedPower(fpwr, swr)
         Try
-            Dim returnLoss As Object
+            Dim reflectionCoefficient As Object
             ' Reflection coefficient magnitude. Example: SWR 2 and 100 W forward gives (1/3)² ×
             ' 100 ≈ 11.11 W reflected, and SWR 1 gives 0 W.
-            returnLoss = (swr - 1) / (swr + 1)
-            Return (fpwr * returnLoss * returnLoss)
+            reflectionCoefficient = (swr - 1) / (swr + 1)
+            Return (fpwr * reflectionCoefficient * reflectionCoefficient)
         Catch ex As Exception
             Return (0)
         End Try
