@@ -832,7 +832,7 @@ Public Class Form1
                 resistance = helper.getR(swr, phase, z)
                 lblR.Text = resistance.ToString("F1")
 
-                reactance = CDbl(helper.getX(z, phase))
+                reactance = helper.getX(z, phase)
                 lblX.Text = reactance.ToString("F1")
 
                 'R and X are calculated here and not read from the data-string forwarded by the LP-100A unit
@@ -1024,9 +1024,9 @@ Public Class Form1
         ' even.
         alpha = Math.Max(0, Math.Min(1, alpha))
 
-        Dim red As Double = (1 - alpha) * Convert.ToInt32(firstcolor.R) + alpha * Convert.ToInt32(secondcolor.R)
-        Dim blue As Double = (1 - alpha) * Convert.ToInt32(firstcolor.B) + alpha * Convert.ToInt32(secondcolor.B)
-        Dim green As Double = (1 - alpha) * Convert.ToInt32(firstcolor.G) + alpha * Convert.ToInt32(secondcolor.G)
+        Dim red As Double = (1 - alpha) * firstcolor.R + alpha * secondcolor.R
+        Dim blue As Double = (1 - alpha) * firstcolor.B + alpha * secondcolor.B
+        Dim green As Double = (1 - alpha) * firstcolor.G + alpha * secondcolor.G
 
         Return Color.FromArgb(255, Convert.ToByte(red), Convert.ToByte(green), Convert.ToByte(blue))
 
@@ -1295,11 +1295,8 @@ Public Class Form1
 
             ' The spacer starts 5 px right of the label and 6 px above its bottom edge. For
             ' example, Label2 at (5,36), sized 45x20, gives (55, 50).
-            Dim Px As Short = lbl.Left + lbl.Width + 5
-            Dim Py As Short = lbl.Top + lbl.Height - 6
-
-            lblPnPos(0) = Px ' point as short array
-            lblPnPos(1) = Py
+            lblPnPos(0) = lbl.Left + lbl.Width + 5
+            lblPnPos(1) = lbl.Top + lbl.Height - 6
 
             Return lblPnPos
 

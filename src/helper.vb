@@ -223,11 +223,9 @@ Module helper
     ''' </summary>
     Function isValidPort(portStr) As Boolean
         Try
-            Dim portToTest As String
             Dim portInt As Double = 0
             Dim isParsed As Boolean
-            portToTest = portStr
-            isParsed = Double.TryParse(portToTest, portInt)
+            isParsed = Double.TryParse(portStr, portInt)
             If isParsed = False Then
                 Return (False)
             Else
@@ -249,10 +247,8 @@ Module helper
                 Return (False)
             Else
                 For Each part As String In ipParts
-                    Dim testStr As String
                     Dim testInt As Integer = 1
-                    testStr = part
-                    If Not Int32.TryParse(testStr, testInt) Then
+                    If Not Int32.TryParse(part, testInt) Then
                         Return (False)
                     End If
                     ' part is a String, so it is compared as a number here.
